@@ -227,12 +227,15 @@ Friend Class ElzedDemoMain
         hFuncOp = lzLinkCallbackOp(AscW("G"), szOpName, szOpClass, szFirstArg, szRestArgs, szResultType, New ElzedCallbackDelegate(AddressOf APITesting.MyOtherExtOperator))
         If hFuncOp > 0 Then APITesting.HandleError(hFuncOp)
 
+        hFuncOp = lzLinkCallbackOp(AscW("G"), "ExtOperator", "prefix", "string", "string", "sin", New ElzedCallbackDelegate(AddressOf ExtFunctions.myOperator))
+        If hFuncOp > 0 Then APITesting.HandleError(hFuncOp)
+
         szOpName = "xfunc"
         szOpClass = "prefix"
         szFirstArg = "number"
         szRestArgs = "number x, number y"
         szResultType = "sin"
-        szExpr = Nothing
+        szExpr = ""
         hFuncOp = lzDefineExpOp(AscW("G"), szOpName, szOpClass, szFirstArg, szRestArgs, szResultType, szExpr)
 
         hFuncOp = lzDefineExpOpStr(AscW("G"), szOpName, "x^y")
@@ -244,7 +247,7 @@ Friend Class ElzedDemoMain
         szFirstArg = "number"
         szRestArgs = "number x, number y"
         szResultType = "sin"
-        szExpr = Nothing
+        szExpr = ""
         hFuncOp = lzReadExpOp(AscW("G"), szOpName, szOpClass, szFirstArg, szRestArgs, szResultType, szExpr)
 
         szExpr = "yfunc.txt"
