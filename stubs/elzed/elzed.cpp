@@ -413,7 +413,6 @@ private:
     std::shared_ptr<Node> call(const std::string &name)
     {
         auto n = std::make_shared<Node>();
-        skip();
         if (!accept(")")) {
             do n->args.push_back(comparison()); while (accept(","));
             if (!accept(")")) throw error();
@@ -573,13 +572,13 @@ static Value eval(const Node &n, const std::vector<Value> *frame)
 // The outcome of the last evaluation, for the lzGetLast... calls.
 static Value gLast;
 
-// Evaluates a handle (or a text, when h is 0), converted to type unless type is 0.
+// Evaluates a text, or else a handle, converted to type unless type is 0.
 static Value evaluate(uint64_t h, const char *text, char type)
 {
     gLast = guard([&] {
         std::shared_ptr<Node> tree;
-        if (h == 0) tree = Parser(text, nullptr).parse();
-        else if (h <= gExpressions.size()) tree = gExpressions[h - 1];
+        if (text) tree = Parser(text, nullptr).parse();
+        else if (h > 0 && h <= gExpressions.size()) tree = gExpressions[h - 1];
         if (!tree) throw fail(eSyntax, "no such expression");
         return type ? convert(eval(*tree, nullptr), type) : eval(*tree, nullptr);
     }, Value());
