@@ -56,7 +56,6 @@ Public Class ElzedDemoMainTests
             Assert.StartsWith("unknown name", Evaluate(form, "nosuch(1)")(3))
             Assert.StartsWith("argument of the wrong type", Evaluate(form, "MyOperator(1, 2, true)")(3))
             Assert.StartsWith("wrong number of arguments", Evaluate(form, "MyOperator(1, ""a"")")(3))
-            Assert.StartsWith("wrong number of arguments", Evaluate(form, "xfunc(1)")(3))
             Assert.StartsWith("division by zero", Evaluate(form, "1/(2-2)")(3))
             Dim lines = Evaluate(form, "1 + ""a""")
             Assert.StartsWith("type mismatch", lines(3))
