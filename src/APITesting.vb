@@ -178,6 +178,7 @@ Module APITesting
     '...........................................................................
     'Test dynamic string callbacks to GetStrVar()
     szStrValue.Value = "Holy wazoo, Batman!"
+    There = ElzedBasicDotNet.lzLinkStrVar(Asc("G"), "szLinkString", szStrValue.Value, 1024)
 
     '...........................................................................
     'Test creating arrays

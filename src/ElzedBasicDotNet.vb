@@ -37,7 +37,7 @@ Public Declare Function lzCreateBoolVar Lib "elzed.dll" (ByVal cScope As Byte, B
 ''' </summary>
 Public Declare Function lzCreateComplexArray Lib "elzed.dll" (ByVal cScope As Byte, ByVal szVariableName As String, ByVal lDimensions As Integer, ByVal lDim1 As Integer, ByVal lDim2 As Integer, ByVal lDim3 As Integer, ByVal lDim4 As Integer, ByVal lDim5 As Integer, ByVal lDim6 As Integer) As ULong
 Public Declare Function lzCreateComplexVar Lib "elzed.dll" (ByVal cScope As Byte, ByVal szVariableName As String, ByVal dRealPart As Double, ByVal dImagPart As Double) As ULong
-Public Declare Function lzCreateNumArray Lib "elzed.dll" (ByVal cScope As Byte, ByVal szVariableName As String, ByVal lDimensions As Integer, ByVal lDim1 As Integer, ByVal lDim2 As Integer, ByVal lDim3 As Integer, ByVal lDim4 As Integer, ByVal lDim5 As Integer, ByVal lDim6 As Integer) As Byte
+Public Declare Function lzCreateNumArray Lib "elzed.dll" (ByVal cScope As Byte, ByVal szVariableName As String, ByVal lDimensions As Integer, ByVal lDim1 As Integer, ByVal lDim2 As Integer, ByVal lDim3 As Integer, ByVal lDim4 As Integer, ByVal lDim5 As Integer, ByVal lDim6 As Integer) As ULong
 Public Declare Function lzCreateNumVar Lib "elzed.dll" (ByVal cScope As Byte, ByVal szVariableName As String, ByVal dVariableValue As Double) As ULong
 Public Declare Function lzCreatePrivateContext Lib "elzed.dll" (ByVal szContextName As String) As Byte
 Public Declare Function lzCreatePublicContext Lib "elzed.dll" (ByVal szContextName As String) As ULong

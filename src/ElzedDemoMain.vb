@@ -446,45 +446,45 @@ Friend Class ElzedDemoMain
             dLoopEndTime = Microsoft.VisualBasic.Timer - dLoopStartTime
             NumResult.Text = CStr(dSum)
 
-        End If
+            iIterations = dBaselineEndTime - dBaselineTime
+            ' Worked example: if the 2000 × 2000 loop takes 2 seconds, 4,000,000 / 2 / 1,000,000 gives
+            ' 2 MIPS, rounded to four decimals.
+            dLastMIPS = System.Math.Round(lIterationsPerSecond / dLoopEndTime / 1000000, 4)
 
-        iIterations = dBaselineEndTime - dBaselineTime
-        ' Worked example: if the 2000 × 2000 loop takes 2 seconds, 4,000,000 / 2 / 1,000,000 gives
-        ' 2 MIPS, rounded to four decimals.
-        dLastMIPS = System.Math.Round(lIterationsPerSecond / dLoopEndTime / 1000000, 4)
+            MIPS.Text = CStr(dLastMIPS)
+            MIPS.Text = MIPS.Text & " MIPS"
+            ' High starts at zero, so the first run with a positive rate sets it.
+            If dLastMIPS > dHighMIPS(iTestExpressionSelection) Then
+                dHighMIPS(iTestExpressionSelection) = dLastMIPS
+                HighMIPS.Text = CStr(dHighMIPS(iTestExpressionSelection))
+                HighMIPS.Text = HighMIPS.Text & " MIPS"
+            End If
+            ' A stored low of zero means no run yet, so the first result always becomes the low.
+            If dLastMIPS < dLowMIPS(iTestExpressionSelection) Or _
+               dLowMIPS(iTestExpressionSelection) = 0 Then
+                dLowMIPS(iTestExpressionSelection) = dLastMIPS
+                LowMIPS.Text = CStr(dLowMIPS(iTestExpressionSelection))
+                LowMIPS.Text = LowMIPS.Text & " MIPS"
+            End If
+            If dLastMIPS < dLowMIPS(iTestExpressionSelection) Or _
+               dLowMIPS(iTestExpressionSelection) = 0 Then
+                dLowMIPS(iTestExpressionSelection) = dLastMIPS
+                LowMIPS.Text = CStr(dLowMIPS(iTestExpressionSelection))
+                LowMIPS.Text = LowMIPS.Text & " MIPS"
+            End If
+            ' Each new run carries half the weight of the stored average, so runs of 2, 4 and 6 show 3
+            ' and then 4.5. Zero means no run yet, so the first run is stored as it is.
+            If dAvrMIPS(iTestExpressionSelection) > 0 Then
+                dAvrMIPS(iTestExpressionSelection) = System.Math.Round((dAvrMIPS(iTestExpressionSelection) + dLastMIPS) / 2, 4)
+            Else
+                dAvrMIPS(iTestExpressionSelection) = dLastMIPS
+            End If
+            AvrMIPS.Text = CStr(dAvrMIPS(iTestExpressionSelection))
+            AvrMIPS.Text = AvrMIPS.Text & " MIPS"
+            MIPSRange.Text = CStr(System.Math.Round(dHighMIPS(iTestExpressionSelection) - dLowMIPS(iTestExpressionSelection), 4))
+            MIPSRange.Text = MIPSRange.Text & " MIPS"
 
-        MIPS.Text = CStr(dLastMIPS)
-        MIPS.Text = MIPS.Text & " MIPS"
-        ' High starts at zero, so the first run with a positive rate sets it.
-        If dLastMIPS > dHighMIPS(iTestExpressionSelection) Then
-            dHighMIPS(iTestExpressionSelection) = dLastMIPS
-            HighMIPS.Text = CStr(dHighMIPS(iTestExpressionSelection))
-            HighMIPS.Text = HighMIPS.Text & " MIPS"
         End If
-        ' A stored low of zero means no run yet, so the first result always becomes the low.
-        If dLastMIPS < dLowMIPS(iTestExpressionSelection) Or _
-           dLowMIPS(iTestExpressionSelection) = 0 Then
-            dLowMIPS(iTestExpressionSelection) = dLastMIPS
-            LowMIPS.Text = CStr(dLowMIPS(iTestExpressionSelection))
-            LowMIPS.Text = LowMIPS.Text & " MIPS"
-        End If
-        If dLastMIPS < dLowMIPS(iTestExpressionSelection) Or _
-           dLowMIPS(iTestExpressionSelection) = 0 Then
-            dLowMIPS(iTestExpressionSelection) = dLastMIPS
-            LowMIPS.Text = CStr(dLowMIPS(iTestExpressionSelection))
-            LowMIPS.Text = LowMIPS.Text & " MIPS"
-        End If
-        ' Each new run carries half the weight of the stored average, so runs of 2, 4 and 6 show 3
-        ' and then 4.5. Zero means no run yet, so the first run is stored as it is.
-        If dAvrMIPS(iTestExpressionSelection) > 0 Then
-            dAvrMIPS(iTestExpressionSelection) = System.Math.Round((dAvrMIPS(iTestExpressionSelection) + dLastMIPS) / 2, 4)
-        Else
-            dAvrMIPS(iTestExpressionSelection) = dLastMIPS
-        End If
-        AvrMIPS.Text = CStr(dAvrMIPS(iTestExpressionSelection))
-        AvrMIPS.Text = AvrMIPS.Text & " MIPS"
-        MIPSRange.Text = CStr(System.Math.Round(dHighMIPS(iTestExpressionSelection) - dLowMIPS(iTestExpressionSelection), 4))
-        MIPSRange.Text = MIPSRange.Text & " MIPS"
 
         ' destroy my private context and all objects it contains
         szErrText = "Speed Test"

@@ -984,10 +984,10 @@ API uint8_t lzGetVarType(uint8_t scope, const char *name)
 #define DIMS int32_t n, int32_t d1, int32_t d2, int32_t d3, int32_t d4, int32_t d5, int32_t d6
 #define DIM_LIST const int dims[6] = { d1, d2, d3, d4, d5, d6 }
 
-API uint8_t lzCreateNumArray(uint8_t scope, const char *name, DIMS)
+API uint64_t lzCreateNumArray(uint8_t scope, const char *name, DIMS)
 {
     DIM_LIST;
-    return guard([&] { createVar(scope, name, 'N', n, dims); return (uint8_t)1; }, (uint8_t)0);
+    return guard([&] { return createVar(scope, name, 'N', n, dims); }, (uint64_t)0);
 }
 
 API uint64_t lzCreateComplexArray(uint8_t scope, const char *name, DIMS)

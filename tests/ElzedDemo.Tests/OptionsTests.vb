@@ -64,6 +64,10 @@ Public Class OptionsTests
             Assert.Equal("3.5", Evaluate(form, "MyOtherOp(1.5, 2)")(1))
             Assert.Equal("Holy wazoo, Batman!", Evaluate(form, "testString")(1).TrimEnd())
             Assert.NotEqual(0, ElzedBasicDotNet.lzSetContext("API Test", False))
+            ' VarTest's numeric array handle is 64 bits wide: none of 256 in a row comes back as 0.
+            For i = 1 To 256
+                Assert.NotEqual(0UL, ElzedBasicDotNet.lzCreateNumArray(Asc("G"), "dRealArray" & i, 2, 4, 4, 0, 0, 0, 0))
+            Next
         End Using
     End Sub
 
