@@ -118,7 +118,7 @@ Module APITesting
     There = ElzedBasicDotNet.lzClearContext()
 
     'Set invert array indices so arrays are like FORTRAN
-    ElzedBasicDotNet.lzSetInvertArrayIndices(1)
+    ElzedBasicDotNet.lzSetInvertArrayIndices(True)
 
     '...........................................................................
     'Create our private context and make it active
@@ -278,7 +278,7 @@ Module APITesting
     'returns either TRUE or FALSE depending on the boolean parameter.
 
     'Get our signature and the parameter count
-    MySig = ElzedBasicDotNet.lzGetParmSig((lLinkID))
+    MySig = ElzedBasicDotNet.lzGetParmSig(lLinkID)
     ' The count and signature come from the same link ID the interpreter passed in.
     ParmCount = ElzedBasicDotNet.lzGetParmCount(lLinkID)
 
@@ -319,16 +319,16 @@ Module APITesting
     dValue = 0
 
     'Get our parameter information (signature,count,types)
-    MySig = ElzedBasicDotNet.lzGetParmSig((lLinkID))
-    ElCount = ElzedBasicDotNet.lzGetParmCount((lLinkID))
+    MySig = ElzedBasicDotNet.lzGetParmSig(lLinkID)
+    ElCount = ElzedBasicDotNet.lzGetParmCount(lLinkID)
 
     ' With no parameters the loop does not run and the result is 0. Two qualifying parameters 1.5
     ' and 2 give 3.5.
     For i = 0 To ElCount - 1
       Mask = ElzedBasicDotNet.lzGetParmType(lLinkID, i)
-      ' Only parameters whose type code is 78 are added; any other parameter is skipped without
-      ' error, so the sum covers just those.
-      If Mask = 78 Then
+      ' Only parameters whose type code is kTypeNum are added; any other parameter is skipped
+      ' without error, so the sum covers just those.
+      If Mask = ElzedBasicDotNet.kTypeNum Then
         dNewValue = ElzedBasicDotNet.lzGetNumParm(lLinkID, i)
         dValue = dValue + dNewValue
       End If
