@@ -350,9 +350,9 @@ Friend Class ElzedDemoMain
         Dim hFesterVar As ULong
         Dim hWazooVar As ULong
         Dim iTestExpressionSelection As Integer
-        Dim iIterations As Double
-        Dim dLoopEndTime As Single
-        Dim lIterationsPerSecond As Double
+        Dim dBaselineElapsedTime As Double
+        Dim dLoopElapsedTime As Single
+        Dim dEvaluationCount As Double
         Dim szExpr As String
         Dim szErrText As String
         Dim dBaselineTime As Double
@@ -427,7 +427,7 @@ Friend Class ElzedDemoMain
 
         ' This equals the 2000 × 2000 evaluations in the loops below, so it has to change whenever
         ' either loop bound changes.
-        lIterationsPerSecond = 4000000
+        dEvaluationCount = 4000000
         dSum = 0.0
 
         If hExp > 0 Then
@@ -442,14 +442,14 @@ Friend Class ElzedDemoMain
                     dSum = dSum + lzEvalExpHndlToNum(hExp)
                 Next j
             Next i
-            ' Timer returns seconds as a Single, so this holds the elapsed seconds of the loop.
-            dLoopEndTime = Microsoft.VisualBasic.Timer - dLoopStartTime
+            ' Timer counts seconds, so this holds the elapsed seconds of the loop.
+            dLoopElapsedTime = Microsoft.VisualBasic.Timer - dLoopStartTime
             NumResult.Text = CStr(dSum)
 
-            iIterations = dBaselineEndTime - dBaselineTime
+            dBaselineElapsedTime = dBaselineEndTime - dBaselineTime
             ' Worked example: if the 2000 × 2000 loop takes 2 seconds, 4,000,000 / 2 / 1,000,000 gives
             ' 2 MIPS, rounded to four decimals.
-            dLastMIPS = System.Math.Round(lIterationsPerSecond / dLoopEndTime / 1000000, 4)
+            dLastMIPS = System.Math.Round(dEvaluationCount / dLoopElapsedTime / 1000000, 4)
 
             MIPS.Text = CStr(dLastMIPS)
             MIPS.Text = MIPS.Text & " MIPS"
