@@ -466,12 +466,6 @@ Friend Class ElzedDemoMain
                 LowMIPS.Text = CStr(dLowMIPS(iTestExpressionSelection))
                 LowMIPS.Text = LowMIPS.Text & " MIPS"
             End If
-            If dLastMIPS < dLowMIPS(iTestExpressionSelection) Or _
-               dLowMIPS(iTestExpressionSelection) = 0 Then
-                dLowMIPS(iTestExpressionSelection) = dLastMIPS
-                LowMIPS.Text = CStr(dLowMIPS(iTestExpressionSelection))
-                LowMIPS.Text = LowMIPS.Text & " MIPS"
-            End If
             ' Each new run carries half the weight of the stored average, so runs of 2, 4 and 6 show 3
             ' and then 4.5. Zero means no run yet, so the first run is stored as it is.
             If dAvrMIPS(iTestExpressionSelection) > 0 Then
